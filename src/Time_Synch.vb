@@ -59,12 +59,13 @@ Public Class Time_Synch
     Private Sub StatusButton_Click(sender As Object, e As EventArgs) Handles StatusButton.Click
         Try
             OutputTB.Text = ""
-            ' Start only sends the start request and does not wait, so the query below can run
-            ' while the service is still starting.
+            ' Start only sends the start request, so the query below waits until the service runs.
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
+                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
             End If
+            Service1.Dispose()
 
             Dim CmdOutput As String = ""
             Dim CmdText As String = "w32tm /query /status"
@@ -108,7 +109,9 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
+                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
             End If
+            Service1.Dispose()
 
             Dim CmdOutput As String = ""
             Dim CmdText As String = "w32tm /tz"
@@ -133,7 +136,9 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
+                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
             End If
+            Service1.Dispose()
 
             Dim CmdOutput As String = ""
             Dim CmdText As String = "w32tm /resync"
@@ -157,7 +162,7 @@ Public Class Time_Synch
             OutputTB.Text = ""
             Dim ServerIp As String = IpTB.Text
             'only host names and addresses may reach the command line
-            If Not Regex.IsMatch(ServerIp, "^[A-Za-z0-9.\-:]*$") Then
+            If Not Regex.IsMatch(ServerIp, "^[A-Za-z0-9.\-:]+$") Then
                 OutputTB.Text = "Invalid server address !!!"
                 Exit Sub
             End If
@@ -165,7 +170,9 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
+                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
             End If
+            Service1.Dispose()
 
             Dim CmdOutput As String = ""
             ' With the default box text this runs "w32tm /config
@@ -199,15 +206,17 @@ Public Class Time_Synch
                 'restarting time service
                 Dim Service1 As New ServiceController("w32time")
                 If Service1.Status = ServiceControllerStatus.Running Then
-                    ' Stop does not wait for the service to stop; the 200 ms pause below is the
-                    ' only wait before Start.
+                    ' Stop and Start only send their requests, so each waits for the service.
                     Service1.Stop()
+                    Service1.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
                 End If
                 Threading.Thread.Sleep(200)
                 Service1.Start()
+                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
                 If Service1.Status = ServiceControllerStatus.Running Then
                     OutputTB.Text = "Time service is restarted !!!"
                 End If
+                Service1.Dispose()
             End If
             Alert.Dispose()
         Catch ex As Exception
@@ -251,6 +260,7 @@ Public Class Time_Synch
             ' the child fills the output pipe and blocks.
             Dim CmdOutput As String = cmd.StandardOutput.ReadToEnd()
             cmd.WaitForExit()
+            cmd.Dispose()
             CmdOutput_ = CmdOutput
             Return True
 

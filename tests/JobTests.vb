@@ -7,6 +7,7 @@ Public Class JobTests
     Private Shared ReadOnly HostPath As String = Environment.GetEnvironmentVariable("PATH")
     Private ReadOnly Host As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
     Private AlertTitle As String = ""
+    Private Clicker As Timer
 
     Public Sub New()
         IO.Directory.CreateDirectory(IO.Path.Combine(Host, "C:\"))
@@ -15,24 +16,30 @@ Public Class JobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Clicker?.Stop()
         Environment.SetEnvironmentVariable("TZ", Nothing)
         IO.Directory.Delete(Host, True)
     End Sub
 
-    'Clicks the named button of the next Alert that opens, as a user would, and keeps its title
-    Private Sub Answer(ButtonName_ As String)
-        Dim Clicker As New Timer With {.Interval = 200}
-        AddHandler Clicker.Tick,
+    'Clicks the named buttons of the next Alerts that open, one each, as a user would, and keeps
+    'the title of the last one clicked
+    Private Sub Answer(ParamArray ButtonNames_ As String())
+        Clicker?.Stop()
+        Dim Buttons As New Queue(Of String)(ButtonNames_)
+        Dim Timer_ As New Timer With {.Interval = 200}
+        AddHandler Timer_.Tick,
             Sub()
                 For Each OpenForm As Form In Application.OpenForms
                     If TypeOf OpenForm Is Alert AndAlso OpenForm.Visible Then
-                        Clicker.Stop()
                         AlertTitle = OpenForm.Text
-                        CType(OpenForm.Controls(ButtonName_), Button).PerformClick()
+                        Dim ButtonName As String = Buttons.Dequeue()
+                        If Buttons.Count = 0 Then Timer_.Stop()
+                        CType(OpenForm.Controls(ButtonName), Button).PerformClick()
                         Exit For
                     End If
                 Next
             End Sub
+        Clicker = Timer_
         Clicker.Start()
     End Sub
 
@@ -117,8 +124,12 @@ Public Class JobTests
         Dim Program = OpenProgram()
         Answer("Cancel_Button")
         Assert.Equal("", Click(Program, "RestartButton"))
-        Answer("OK_Button")
-        Assert.Equal("Time service is restarted !!!", Click(Program, "RestartButton"))
+        'the second restart finds the service running; the second OK would close an Exception alert
+        For Each Restart In {1, 2}
+            Answer("OK_Button", "OK_Button")
+            Assert.Equal("Time service is restarted !!!", Click(Program, "RestartButton"))
+            Assert.Equal("Restart", AlertTitle)
+        Next
     End Sub
 
     <Fact>
