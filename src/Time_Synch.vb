@@ -17,6 +17,8 @@ Public Class Time_Synch
     End Property
     'MODULE LEVEL
     Dim AppVersion As String = "1.0.1"
+    'longest wait for the time service to start or stop
+    Dim ServiceTimeout As TimeSpan = TimeSpan.FromSeconds(30)
     Dim Expression = "^((25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\.){3}(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)$"
 
 #Region "FORM LOAD CLOSING"
@@ -63,7 +65,7 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
-                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+                Service1.WaitForStatus(ServiceControllerStatus.Running, ServiceTimeout)
             End If
             Service1.Dispose()
 
@@ -109,7 +111,7 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
-                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+                Service1.WaitForStatus(ServiceControllerStatus.Running, ServiceTimeout)
             End If
             Service1.Dispose()
 
@@ -136,7 +138,7 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
-                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+                Service1.WaitForStatus(ServiceControllerStatus.Running, ServiceTimeout)
             End If
             Service1.Dispose()
 
@@ -170,7 +172,7 @@ Public Class Time_Synch
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
-                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+                Service1.WaitForStatus(ServiceControllerStatus.Running, ServiceTimeout)
             End If
             Service1.Dispose()
 
@@ -208,11 +210,11 @@ Public Class Time_Synch
                 If Service1.Status = ServiceControllerStatus.Running Then
                     ' Stop and Start only send their requests, so each waits for the service.
                     Service1.Stop()
-                    Service1.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
+                    Service1.WaitForStatus(ServiceControllerStatus.Stopped, ServiceTimeout)
                 End If
                 Threading.Thread.Sleep(200)
                 Service1.Start()
-                Service1.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+                Service1.WaitForStatus(ServiceControllerStatus.Running, ServiceTimeout)
                 If Service1.Status = ServiceControllerStatus.Running Then
                     OutputTB.Text = "Time service is restarted !!!"
                 End If
