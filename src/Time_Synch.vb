@@ -168,7 +168,6 @@ Public Class Time_Synch
                 OutputTB.Text = "Invalid server address !!!"
                 Exit Sub
             End If
-            Dim SB As New System.Text.StringBuilder
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
@@ -260,10 +259,9 @@ Public Class Time_Synch
             Threading.Thread.Sleep(100)
             ' Output is read to the end before WaitForExit, because waiting first can hang once
             ' the child fills the output pipe and blocks.
-            Dim CmdOutput As String = cmd.StandardOutput.ReadToEnd()
+            CmdOutput_ = cmd.StandardOutput.ReadToEnd()
             cmd.WaitForExit()
             cmd.Dispose()
-            CmdOutput_ = CmdOutput
             Return True
 
         Catch ex As Exception
