@@ -61,7 +61,7 @@ Public Class Time_Synch
     Private Sub StatusButton_Click(sender As Object, e As EventArgs) Handles StatusButton.Click
         Try
             OutputTB.Text = ""
-            ' Start only sends the start request, so the query below waits until the service runs.
+            ' Start only sends the start request, so it waits for the service to run before the query below.
             Dim Service1 As New ServiceController("w32time")
             If Service1.Status <> ServiceControllerStatus.Running Then
                 Service1.Start()
